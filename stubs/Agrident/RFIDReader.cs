@@ -69,7 +69,7 @@ namespace Agrident
                 }
                 object current = new object();
                 session = current;
-                new Thread(() => Stream(current)) { IsBackground = true }.Start();
+                new Thread(() => StreamTagNumbers(current)) { IsBackground = true }.Start();
             }
         }
 
@@ -146,7 +146,7 @@ namespace Agrident
             }
         }
 
-        private void Stream(object current)
+        private void StreamTagNumbers(object current)
         {
             while (session == current)
             {
