@@ -107,9 +107,9 @@ namespace Agrident
                 lastError = "a block takes 4 bytes, not " + data.Length;
                 return 1;
             }
-            string key = "block" + block + "=";
-            List<string> lines = File.ReadAllLines(ReaderFile()).Where(l => !l.Trim().StartsWith(key)).ToList();
-            lines.Add(key + BitConverter.ToString(data));
+            string key = "block" + block;
+            List<string> lines = File.ReadAllLines(ReaderFile()).Where(l => l.Split('=')[0].Trim() != key).ToList();
+            lines.Add(key + "=" + BitConverter.ToString(data));
             File.WriteAllLines(ReaderFile(), lines);
             return 0;
         }
