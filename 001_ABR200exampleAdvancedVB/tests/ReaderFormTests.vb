@@ -69,6 +69,9 @@ Public MustInherit Class ReaderFormTests
     <Fact>
     Public Sub ReadBlockShowsHexAndText()
         Assert.Equal("41-42-43-44 / ABCD", MessageAfterClick("ButtonReadBlock"))
+        ' Typed text is no block number: the list keeps block 7.
+        Control("ComboBoxBlockNumber").Text = "x"
+        Assert.Equal("41-42-43-44 / ABCD", MessageAfterClick("ButtonReadBlock"))
     End Sub
 
     <Fact>

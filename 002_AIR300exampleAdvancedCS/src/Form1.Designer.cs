@@ -179,6 +179,7 @@ namespace AIR300exampleAdvanced_CS
 			//
 			//ComboBoxBlockNumber
 			//
+			ComboBoxBlockNumber.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList;
 			ComboBoxBlockNumber.Location = new System.Drawing.Point(172, 58);
 			ComboBoxBlockNumber.Name = "ComboBoxBlockNumber";
 			ComboBoxBlockNumber.Size = new System.Drawing.Size(57, 23);

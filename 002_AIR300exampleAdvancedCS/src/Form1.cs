@@ -289,8 +289,8 @@ namespace AIR300exampleAdvanced_CS
 
         private byte GetBlocknumber()
         {
-            // Parses the combo text, which Form1_Load fills with block numbers 5 to 13; text typed
-            // in its place is parsed as given.
+            // Parses the combo text; the DropDownList holds only the block numbers 5 to 13 that
+            // Form1_Load fills in, so no typed text reaches the parse.
             return byte.Parse(ComboBoxBlockNumber.Text);
         }
 

@@ -81,6 +81,9 @@ namespace AIR300exampleAdvanced_CS.Tests
         public void ReadBlockShowsHexAndText()
         {
             Assert.Equal("41-42-43-44 / ABCD", MessageAfterClick("ButtonReadBlock"));
+            // Typed text is no block number: the list keeps block 7.
+            Control("ComboBoxBlockNumber").Text = "x";
+            Assert.Equal("41-42-43-44 / ABCD", MessageAfterClick("ButtonReadBlock"));
         }
 
         [Fact]

@@ -111,6 +111,7 @@ Partial Class Form1
         '
         'ComboBoxBlockNumber
         '
+        Me.ComboBoxBlockNumber.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBoxBlockNumber.Location = New System.Drawing.Point(172, 58)
         Me.ComboBoxBlockNumber.Name = "ComboBoxBlockNumber"
         Me.ComboBoxBlockNumber.Size = New System.Drawing.Size(57, 23)
