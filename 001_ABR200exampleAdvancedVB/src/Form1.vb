@@ -32,7 +32,7 @@ Public Class Form1
 
         ' init the block combobox widget
         ' fill the range of allowable block numbers, default is 7
-        For i As Integer = 5 To &HD
+        For i As Integer = 5 To 13
             ComboBoxBlockNumber.Items.Add(i.ToString)
         Next
         ' Items run 5 to 13, so index 2 selects block 7.
