@@ -41,7 +41,7 @@ namespace AIR300exampleAdvanced_CS
         private bool StartRfidReader()
         {
             myReader.PortOpen = true;
-            return (myReader.PortOpen);
+            return myReader.PortOpen;
         }
 
         private void StopRfidReader()
@@ -51,10 +51,9 @@ namespace AIR300exampleAdvanced_CS
 
         private void myReader_TagdataReceived(Agrident.RFIDReader.TAGINFOPTYPE tagInfo)
         {
-            Agrident.RFIDReader.TagdataReceivedEventHandler myDelegate = new Agrident.RFIDReader.TagdataReceivedEventHandler(myTagdataReceivedHandler);
             // TagdataReceived may be raised off the UI thread, so the handler is queued onto the
             // form's thread with BeginInvoke instead of touching controls here.
-            this.BeginInvoke(myDelegate, new object[] { tagInfo });
+            this.BeginInvoke(new Agrident.RFIDReader.TagdataReceivedEventHandler(myTagdataReceivedHandler), new object[] { tagInfo });
         }
 
         private void myTagdataReceivedHandler(Agrident.RFIDReader.TAGINFOPTYPE tagdata)
@@ -300,12 +299,9 @@ namespace AIR300exampleAdvanced_CS
             // block data 4 characters long; e.g. "AB" becomes "AB  ".
             string str = TextBoxWriteData.Text.PadRight(4);
 
-            System.Text.Encoding encoding = System.Text.Encoding.Default;
             // With a single-byte default code page this yields 4 bytes; a multi-byte code page can
             // yield more.
-            byte[] data = encoding.GetBytes(str);
-
-            return data;
+            return System.Text.Encoding.Default.GetBytes(str);
         }
         #endregion
 
