@@ -68,14 +68,14 @@ Public Class Form1
     End Sub
 
     Private Sub UpdateGUI()
-        Dim b As Boolean = myReader.PortOpen
-        If b Then LabelTagnumber.Text = ""
-        ButtonReader.Text = IIf(b, "STOP read", "START read")
-        ButtonReader.BackColor = IIf(b, Color.Red, SystemColors.Control)
-        PanelAdvanced.Enabled = Not b
-        PanelRegistry.Enabled = Not b
+        Dim bReading As Boolean = myReader.PortOpen
+        If bReading Then LabelTagnumber.Text = ""
+        ButtonReader.Text = IIf(bReading, "STOP read", "START read")
+        ButtonReader.BackColor = IIf(bReading, Color.Red, SystemColors.Control)
+        PanelAdvanced.Enabled = Not bReading
+        PanelRegistry.Enabled = Not bReading
         ' Tag numbers are accepted only while the port is open from the START button.
-        bModeReadTagnumbers = b
+        bModeReadTagnumbers = bReading
     End Sub
 
 
@@ -148,13 +148,13 @@ Public Class Form1
 
     Private Sub WriteBlock()
         If Not StartRfidReader() Then Exit Sub
-        Dim s = WriteSingleBlock()
+        Dim errorText = WriteSingleBlock()
         StopRfidReader()
         ' WriteSingleBlock returns an empty string on success, otherwise the error text.
-        If s.Length < 1 Then
+        If errorText.Length < 1 Then
             MsgBox("ok", MsgBoxStyle.Information, String.Format("write block {0}", GetBlocknumber()))
         Else
-            MsgBox(s, MsgBoxStyle.Critical, String.Format("write block {0}", GetBlocknumber()))
+            MsgBox(errorText, MsgBoxStyle.Critical, String.Format("write block {0}", GetBlocknumber()))
         End If
     End Sub
 
@@ -179,8 +179,8 @@ Public Class Form1
     Private Function GetUserData() As Byte()
         ' Short input is padded with spaces and only the first four characters are encoded, e.g.
         ' "AB" becomes "AB  ".
-        Dim s As String = TextBoxWriteData.Text.PadRight(4)
-        Return System.Text.Encoding.Default.GetBytes(s.ToCharArray(), 0, 4)
+        Dim input As String = TextBoxWriteData.Text.PadRight(4)
+        Return System.Text.Encoding.Default.GetBytes(input.ToCharArray(), 0, 4)
     End Function
 
     Private Sub ButtonRegistryCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRegistryCheck.Click
